@@ -1,0 +1,99 @@
+Imports System.IO
+Public Class dlmessages
+    Private Sub dlmessages_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Show()
+        Me.Refresh()
+        Dim messageNumber As Integer = sendHttpRequest(LoginServer & "?privKey=" & privKey & "&action=messagelistnumber&username=" & ui.CURRUSER.Text)
+        If messageNumber = "0" Then
+            'LOAD AND DISPLAY MAIN FORM THEN CLOSE THIS FORM
+            MsgBox("You have no messages waiting to download", MsgBoxStyle.Information, "No Messages")
+            ui.loadInbox()
+            Close()
+        Else
+            TOTALDOWNLOAD.Text = messageNumber
+            ui.Text = "SecuriSend - " & messageNumber & " new Message(s)"
+            Dim client As New System.Net.WebClient()
+            Dim messageList As String = client.DownloadString(LoginServer & "?privKey=" & privKey & "&action=messagelist&username=" & ui.CURRUSER.Text)
+            While client.IsBusy
+            End While
+            ProgressBar1.Style = ProgressBarStyle.Continuous
+            Dim boolEmpty As Boolean = False
+            If messageNumber = "1" Then
+                Dim MessageMain() As String = messageList.Split(";")
+                Dim messageID As String = MessageMain(0)
+                Dim dateTime As String = MessageMain(1)
+                Dim subject As String = MessageMain(2)
+                Dim encMessage As String = MessageMain(3)
+                Dim messageFile As New StreamWriter(dataFiles & ui.CURRUSER.Text & "\" & messageID)
+                Dim messageFileN As String = dateTime & ";" & subject & ";" & encMessage
+                messageFile.Write(messageFileN)
+                messageFile.Close()
+                'READ AND PUT MESSAGEID INTO INBOX FILE AND DISPLAY ONSCREEN
+                Dim r As StreamReader
+                r = New StreamReader(dataFiles & ui.CURRUSER.Text & "\inbox")
+                Dim msgCount As String = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
+                r.Close()
+                Dim setMsgId As String = messageID & ";" & msgCount
+                Dim objWriter As New System.IO.StreamWriter(dataFiles & ui.CURRUSER.Text & "\inbox")
+                objWriter.Write(setMsgId)
+                objWriter.Close()
+
+                AMOUNTDOWNLOAD.Text = "1"
+                ProgressBar1.Minimum = 0
+                ProgressBar1.Maximum = 1
+                ProgressBar1.Value = 1
+            Else
+                Dim deMessageMain() As String = messageList.Split("|")
+                Dim messageCount As Integer = 0
+                For Each x In deMessageMain
+                    Dim ReadMessageMain() As String = x.Split(";")
+                    Dim ReadmessageID As String = ReadMessageMain(0)
+                    Dim ReaddateTime As String = ReadMessageMain(1)
+                    Dim Readsubject As String = ReadMessageMain(2)
+                    Dim ReadencMessage As String = ReadMessageMain(3)
+                    Dim ReadMessageFile As New StreamWriter(dataFiles & ui.CURRUSER.Text & "\" & ReadmessageID)
+                    Dim ReadMessageFileN As String = ReaddateTime & ";" & Readsubject & ";" & ReadencMessage
+                    ReadMessageFile.Write(ReadMessageFileN)
+                    ReadMessageFile.Close()
+                    'READ AND PUT MESSAGEID INTO INBOX FILE AND DISPLAY ONSCREEN
+                    Dim rr As StreamReader
+                    rr = New StreamReader(dataFiles & ui.CURRUSER.Text & "\inbox")
+                    Dim ReadmsgCount As String = rr.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
+                    If ReadmsgCount = "" Then boolEmpty = True
+                    rr.Close()
+                    Dim ReadsetMsgId As String = ReadmessageID & ";" & ReadmsgCount
+                    Dim ReadobjWriter As New System.IO.StreamWriter(dataFiles & ui.CURRUSER.Text & "\inbox")
+                    ReadobjWriter.Write(ReadsetMsgId)
+                    ReadobjWriter.Close()
+                    messageCount = messageCount + 1
+                    AMOUNTDOWNLOAD.Text = messageCount
+                    ProgressBar1.Minimum = 0
+                    ProgressBar1.Maximum = messageNumber
+                    ProgressBar1.Value = messageCount
+                    Threading.Thread.Sleep(1000)
+                    Me.Show()
+                    Me.Refresh()
+                Next
+            End If
+            'REMOVE TRAILING SEMICOLON
+            If boolEmpty = True Then
+                Dim msgCount As String
+                Dim r As StreamReader
+                r = New StreamReader(dataFiles & ui.CURRUSER.Text & "\inbox")
+                msgCount = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
+                r.Close()
+                Dim MSGID As String = msgCount.Substring(0, msgCount.Length - 1)
+                Dim objWriter As New System.IO.StreamWriter(dataFiles & ui.CURRUSER.Text & "\inbox")
+                objWriter.Write(MSGID)
+                objWriter.Close()
+            End If
+            PROGRESSSTATUS.Visible = True
+            CLOSEBUTTON.Visible = True
+        End If
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles CLOSEBUTTON.Click
+        ui.loadInbox()
+        Close()
+    End Sub
+End Class
