@@ -3,17 +3,17 @@ Public Class dlmessages
     Private Sub dlmessages_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Show()
         Me.Refresh()
-        Dim messageNumber As Integer = sendHttpRequest(LoginServer & "?privKey=" & privKey & "&action=messagelistnumber&username=" & ui.CURRUSER.Text)
+        Dim messageNumber As Integer = sendHttpRequest(LoginServer & "?privKey=" & privKey & "&action=messagelistnumber&username=" & MainForm.CURRUSER.Text)
         If messageNumber = "0" Then
             'LOAD AND DISPLAY MAIN FORM THEN CLOSE THIS FORM
             MsgBox("You have no messages waiting to download", MsgBoxStyle.Information, "No Messages")
-            ui.loadInbox()
+            MainForm.loadInbox()
             Close()
         Else
             TOTALDOWNLOAD.Text = messageNumber
-            ui.Text = "SecuriSend - " & messageNumber & " new Message(s)"
+            MainForm.Text = "SecuriSend - " & messageNumber & " new Message(s)"
             Dim client As New System.Net.WebClient()
-            Dim messageList As String = client.DownloadString(LoginServer & "?privKey=" & privKey & "&action=messagelist&username=" & ui.CURRUSER.Text)
+            Dim messageList As String = client.DownloadString(LoginServer & "?privKey=" & privKey & "&action=messagelist&username=" & MainForm.CURRUSER.Text)
             While client.IsBusy
             End While
             ProgressBar1.Style = ProgressBarStyle.Continuous
@@ -24,17 +24,17 @@ Public Class dlmessages
                 Dim dateTime As String = MessageMain(1)
                 Dim subject As String = MessageMain(2)
                 Dim encMessage As String = MessageMain(3)
-                Dim messageFile As New StreamWriter(dataFiles & ui.CURRUSER.Text & "\" & messageID)
+                Dim messageFile As New StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\" & messageID)
                 Dim messageFileN As String = dateTime & ";" & subject & ";" & encMessage
                 messageFile.Write(messageFileN)
                 messageFile.Close()
                 'READ AND PUT MESSAGEID INTO INBOX FILE AND DISPLAY ONSCREEN
                 Dim r As StreamReader
-                r = New StreamReader(dataFiles & ui.CURRUSER.Text & "\inbox")
+                r = New StreamReader(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                 Dim msgCount As String = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
                 r.Close()
                 Dim setMsgId As String = messageID & ";" & msgCount
-                Dim objWriter As New System.IO.StreamWriter(dataFiles & ui.CURRUSER.Text & "\inbox")
+                Dim objWriter As New System.IO.StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                 objWriter.Write(setMsgId)
                 objWriter.Close()
 
@@ -51,18 +51,18 @@ Public Class dlmessages
                     Dim ReaddateTime As String = ReadMessageMain(1)
                     Dim Readsubject As String = ReadMessageMain(2)
                     Dim ReadencMessage As String = ReadMessageMain(3)
-                    Dim ReadMessageFile As New StreamWriter(dataFiles & ui.CURRUSER.Text & "\" & ReadmessageID)
+                    Dim ReadMessageFile As New StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\" & ReadmessageID)
                     Dim ReadMessageFileN As String = ReaddateTime & ";" & Readsubject & ";" & ReadencMessage
                     ReadMessageFile.Write(ReadMessageFileN)
                     ReadMessageFile.Close()
                     'READ AND PUT MESSAGEID INTO INBOX FILE AND DISPLAY ONSCREEN
                     Dim rr As StreamReader
-                    rr = New StreamReader(dataFiles & ui.CURRUSER.Text & "\inbox")
+                    rr = New StreamReader(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                     Dim ReadmsgCount As String = rr.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
                     If ReadmsgCount = "" Then boolEmpty = True
                     rr.Close()
                     Dim ReadsetMsgId As String = ReadmessageID & ";" & ReadmsgCount
-                    Dim ReadobjWriter As New System.IO.StreamWriter(dataFiles & ui.CURRUSER.Text & "\inbox")
+                    Dim ReadobjWriter As New System.IO.StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                     ReadobjWriter.Write(ReadsetMsgId)
                     ReadobjWriter.Close()
                     messageCount = messageCount + 1
@@ -79,11 +79,11 @@ Public Class dlmessages
             If boolEmpty = True Then
                 Dim msgCount As String
                 Dim r As StreamReader
-                r = New StreamReader(dataFiles & ui.CURRUSER.Text & "\inbox")
+                r = New StreamReader(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                 msgCount = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
                 r.Close()
                 Dim MSGID As String = msgCount.Substring(0, msgCount.Length - 1)
-                Dim objWriter As New System.IO.StreamWriter(dataFiles & ui.CURRUSER.Text & "\inbox")
+                Dim objWriter As New System.IO.StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                 objWriter.Write(MSGID)
                 objWriter.Close()
             End If
@@ -93,7 +93,7 @@ Public Class dlmessages
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles CLOSEBUTTON.Click
-        ui.loadInbox()
+        MainForm.loadInbox()
         Close()
     End Sub
 End Class

@@ -1,7 +1,7 @@
 Public Class newtext
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim sendstatus As String = getip.sendMessage(ui.CURRUSER.Text, TOID.Text, SUBJECT.Text, CONTENT.Text)
+        Dim sendstatus As String = getip.sendMessage(MainForm.CURRUSER.Text, TOID.Text, SUBJECT.Text, CONTENT.Text)
         ' Only the exact reply "sent" counts as success; any other reply leaves the form open with
         ' its fields intact for a retry.
         If sendstatus = "sent" Then

@@ -16,9 +16,9 @@ Public Class starting
                 IO.Directory.CreateDirectory(getip.dataFiles & USERNAME.Text)
                 IO.File.Create(getip.dataFiles & USERNAME.Text & "\inbox").Dispose()
             End If
-            ui.CURRUSER.Text = USERNAME.Text
-            ui.CURRPASS.Text = PASSWORD.Text
-            ui.Show()
+            MainForm.CURRUSER.Text = USERNAME.Text
+            MainForm.CURRPASS.Text = PASSWORD.Text
+            MainForm.Show()
             dlmessages.Show()
             Me.Close()
         End If
@@ -49,9 +49,9 @@ Public Class starting
             IO.Directory.CreateDirectory(getip.dataFiles & USERNAME.Text)
             IO.File.Create(getip.dataFiles & USERNAME.Text & "\inbox").Dispose()
             MsgBox("Thanks for registering. You will now be logged in", MsgBoxStyle.Information, "Registered")
-            ui.Show()
-            ui.CURRUSER.Text = USERNAME.Text
-            ui.CURRPASS.Text = PASSWORD.Text
+            MainForm.Show()
+            MainForm.CURRUSER.Text = USERNAME.Text
+            MainForm.CURRPASS.Text = PASSWORD.Text
             getip.sendMessage("SecuriSend", USERNAME.Text, "Welcome to SecuriSend", "Welcome to SecuriSend! You are now able to send encrypted messages to other users")
             getip.sendMessage("SecuriSend", USERNAME.Text, "How to Use SecuriSend", "You can learn how to use SecuriSend at www.messaging-site.example/howto")
             dlmessages.Show()
