@@ -152,7 +152,7 @@ Public Class MainForm
     End Sub
 
     Private Sub HelpContentsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpContentsToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://messaging.example/help")
+        openLink("http://messaging.example/help")
     End Sub
 
     Private Sub CryptTestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -161,11 +161,17 @@ Public Class MainForm
 
     Private Sub AD_LABEL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AD_LABEL.Click
         If TEMP.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) OrElse TEMP.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
-            System.Diagnostics.Process.Start(TEMP.Text)
+            openLink(TEMP.Text)
         End If
     End Sub
 
     Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
-
+        Dim updateStatus As String = CStr(sendHttpRequest(LoginServer & "?action=checkupdate&privKey=" & privKey))
+        If updateStatus = "KeyWrong" Then
+            MsgBox("This software is out of date. Please update this software", MsgBoxStyle.Critical, "Software out of date")
+        End If
+        If updateStatus = "uptodate" Then
+            MsgBox("This software is up to date", MsgBoxStyle.Information, "Up to date")
+        End If
     End Sub
 End Class

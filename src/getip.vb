@@ -58,6 +58,15 @@ Module getip
         Return unBinaryString
     End Function
 
+    'Mono's shell execute opens no links on Linux: there, xdg-open opens them.
+    Sub openLink(ByVal link As String)
+        Try
+            Process.Start(link)
+        Catch ex As System.ComponentModel.Win32Exception
+            Process.Start("xdg-open", link)
+        End Try
+    End Sub
+
     Function sendMessage(ByVal FromUser As String, ByVal ToUser As String, ByVal Subject As String, ByVal Message As String)
         Dim EncryptedSubject As String = DoBinary(Subject)
         Dim EncryptedMessage As String = DoBinary(Message)
