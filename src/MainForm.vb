@@ -61,7 +61,7 @@ Public Class MainForm
 
             Dim splarr() As String = strarr.Split("|")
             Dim ad1 As String = splarr(0)
-            Dim ad2 As String = splarr(1)
+            Dim ad2 As String = If(splarr.Length > 1, splarr(1), "")
 
             AD_LABEL.Text = ad1
             TEMP.Text = ad2
@@ -83,7 +83,7 @@ Public Class MainForm
 
         Dim strtemplist() As String = strtemp.Split("|")
         If strtemplist.Length < 2 Then Exit Sub
-        Dim filetoopen As String = strtemplist(1)
+        Dim filetoopen As String = strtemplist(strtemplist.Length - 1)
         Dim strsreader As StreamReader = New StreamReader(dataFiles & CURRUSER.Text & "\" & filetoopen)
         Dim strstemp As String = strsreader.ReadToEnd()
         strsreader.Close()

@@ -20,7 +20,7 @@ Public Class dlmessages
             Dim boolEmpty As Boolean = False
             If messageNumber = "1" Then
                 Dim MessageMain() As String = messageList.Split(";")
-                Dim messageID As String = MessageMain(0)
+                Dim messageID As String = Path.GetFileName(MessageMain(0).Replace("\", "/"))
                 Dim dateTime As String = MessageMain(1)
                 Dim subject As String = MessageMain(2)
                 Dim encMessage As String = MessageMain(3)
@@ -32,6 +32,7 @@ Public Class dlmessages
                 Dim r As StreamReader
                 r = New StreamReader(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                 Dim msgCount As String = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
+                If msgCount = "" Then boolEmpty = True
                 r.Close()
                 Dim setMsgId As String = messageID & ";" & msgCount
                 Dim objWriter As New System.IO.StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\inbox")
@@ -47,7 +48,7 @@ Public Class dlmessages
                 Dim messageCount As Integer = 0
                 For Each x In deMessageMain
                     Dim ReadMessageMain() As String = x.Split(";")
-                    Dim ReadmessageID As String = ReadMessageMain(0)
+                    Dim ReadmessageID As String = Path.GetFileName(ReadMessageMain(0).Replace("\", "/"))
                     Dim ReaddateTime As String = ReadMessageMain(1)
                     Dim Readsubject As String = ReadMessageMain(2)
                     Dim ReadencMessage As String = ReadMessageMain(3)

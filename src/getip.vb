@@ -9,19 +9,20 @@ Module getip
     Public Function getServerFile()
         Dim objReader As New System.IO.StreamReader(dataFiles & "commserver")
         Dim FILECONTENT As String = objReader.ReadToEnd()
+        objReader.Close()
         Dim hst As String
         hst = Dns.GetHostEntry(FILECONTENT).AddressList(0).ToString
         Return hst
     End Function
 
     Private Function customCertValidation(sender As Object, cert As System.Security.Cryptography.X509Certificates.X509Certificate, chain As System.Security.Cryptography.X509Certificates.X509Chain, errors As System.Net.Security.SslPolicyErrors) As Boolean
-        Return True
+        Return errors = System.Net.Security.SslPolicyErrors.None
     End Function
 
     Function sendHttpRequest(ByVal requestUrl As String)
         Dim webClient As WebClient = New WebClient()
         Try
-            'If we proceed, we're going to allow untrusted certificates by disabling validation checks.
+            'If we proceed, only a trusted certificate for the server's address is accepted.
             Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf customCertValidation
             Dim responseData As String = webClient.DownloadString(requestUrl)
             Return responseData

@@ -6,8 +6,9 @@ Public Class starting
         Panel1.Visible = True
         STATUS.Text = "Attempting login..."
         Dim attemptLogin As String = CStr(getip.sendHttpRequest(getip.LoginServer & "?action=checklogin&privKey=" & getip.privKey & "&username=" & Uri.EscapeDataString(USERNAME.Text) & "&password=" & Uri.EscapeDataString(PASSWORD.Text)))
-        While attemptLogin = ""
-        End While
+        If attemptLogin <> "logingood" Then
+            Panel1.Visible = False
+        End If
         If attemptLogin = "logingood" Then
             STATUS.Text = "Login Successful"
             If IO.File.Exists(getip.dataFiles & USERNAME.Text & "\inbox") = False Then
@@ -59,6 +60,8 @@ Public Class starting
         ElseIf registering = "alreadyreg" Then
             Panel1.Visible = False
             MsgBox("A user is already registered with that username. Please pick a different one", MsgBoxStyle.Exclamation, "Already Taken")
+        Else
+            Panel1.Visible = False
         End If
     End Sub
 

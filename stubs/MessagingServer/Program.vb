@@ -1,9 +1,11 @@
 ' Stand-in for the messaging server that the program talks to, which can't be had here.
-' It serves /securisend/login.php over HTTPS on 127.0.0.1:443 with a self-signed certificate made
-' at start, and answers every action that the program calls from what it keeps in memory: accounts
+' It serves /securisend/login.php over HTTPS on 127.0.0.1:443 with a self-signed certificate for
+' 127.0.0.1, made at its first start and kept beside it (standin.pfx, and standin.crt for the trust
+' store of the program, which checks certificates), and answers every action that the program calls from what it keeps in memory: accounts
 ' and the messages that wait for them. Start settings: --Key=<the key the program carries> and,
 ' for the ad service stand-in, --Ad="text|link" (with none, checkads answers HIDE).
 Imports System.Collections.Generic
+Imports System.IO
 Imports System.Net
 Imports System.Security.Cryptography
 Imports System.Security.Cryptography.X509Certificates
@@ -33,9 +35,19 @@ Module Program
     End Sub
 
     Function MakeCertificate() As X509Certificate2
+        Dim kept As String = Path.Combine(AppContext.BaseDirectory, "standin.pfx")
+        If File.Exists(kept) Then Return X509CertificateLoader.LoadPkcs12FromFile(kept, Nothing)
         Using rsa As RSA = RSA.Create(2048)
-            Dim request As New CertificateRequest("CN=localhost", rsa, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1)
-            Return request.CreateSelfSigned(DateTimeOffset.UtcNow.AddDays(-1), DateTimeOffset.UtcNow.AddYears(1))
+            Dim request As New CertificateRequest("CN=127.0.0.1", rsa, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1)
+            ' Mono matches the address that the program asks for against the DNS names.
+            Dim names As New SubjectAlternativeNameBuilder()
+            names.AddDnsName("127.0.0.1")
+            names.AddIpAddress(IPAddress.Loopback)
+            request.CertificateExtensions.Add(names.Build())
+            Dim certificate As X509Certificate2 = request.CreateSelfSigned(DateTimeOffset.UtcNow.AddDays(-1), DateTimeOffset.UtcNow.AddYears(10))
+            File.WriteAllBytes(kept, certificate.Export(X509ContentType.Pkcs12))
+            File.WriteAllText(Path.ChangeExtension(kept, ".crt"), certificate.ExportCertificatePem())
+            Return certificate
         End Using
     End Function
 

@@ -8,11 +8,13 @@ Imports SecuriSend
 <Assembly: AssemblyFixture(GetType(StandIn))>
 
 ''' <summary>Runs the stand-in server of stubs/MessagingServer for the tests, with the key that the
-''' program carries, and puts a recording xdg-open first on PATH to catch the links the program opens.</summary>
+''' program carries, trusts its certificate, and puts a recording xdg-open first on PATH to catch the
+''' links the program opens.</summary>
 Public Class StandIn
     Implements IDisposable
 
     Public Shared ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "securisend-tests", "opened")
+    Shared ReadOnly Program As String = GetType(StandIn).Assembly.GetCustomAttributes(Of AssemblyMetadataAttribute)().Single(Function(a) a.Key = "StandInServer").Value
     Shared Server As Process
 
     Public Sub New()
@@ -22,11 +24,13 @@ Public Class StandIn
         Process.Start(New ProcessStartInfo("chmod", "+x """ & Path.Combine(folder, "xdg-open") & """") With {.UseShellExecute = False}).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
         Start()
+        'Mono reads its trust store from XDG_CONFIG_HOME: the tests keep it where README's start does.
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.GetFullPath(Path.Combine(Path.GetDirectoryName(Program), "..", "..", "trust")))
+        Process.Start(New ProcessStartInfo("cert-sync", "--quiet --user """ & Path.Combine(Path.GetDirectoryName(Program), "standin.crt") & """") With {.UseShellExecute = False}).WaitForExit()
     End Sub
 
     Public Shared Sub Start(ParamArray settings As String())
-        Dim server As String = GetType(StandIn).Assembly.GetCustomAttributes(Of AssemblyMetadataAttribute)().Single(Function(a) a.Key = "StandInServer").Value
-        Dim arguments As String = String.Join(" ", {"""" & server & """", "--Key=" & privKey, "--Logging:LogLevel:Default=Warning"}.Concat(settings))
+        Dim arguments As String = String.Join(" ", {"""" & Program & """", "--Key=" & privKey, "--Logging:LogLevel:Default=Warning"}.Concat(settings))
         StandIn.Server = Process.Start(New ProcessStartInfo("dotnet", arguments) With {.UseShellExecute = False})
         For tries As Integer = 1 To 200
             Try

@@ -58,6 +58,12 @@ Public Class Registering
                             login.Button2.PerformClick()
                             login.PASSWORD.Text = "secret"
                             login.Button2.PerformClick()
+                            privKey = "AN_OLD_KEY"
+                            Try
+                                login.Button2.PerformClick()
+                            Finally
+                                privKey = "YOUR_PRIVATE_KEY"
+                            End Try
                             Assert.Equal(4, Said.Count)
                             Assert.StartsWith("Registration: It's easy to register", Said(0))
                             Assert.EndsWith(": Please enter a username", Said(1))
@@ -83,7 +89,7 @@ Public Class LoggingIn
     End Sub
 
     <Fact>
-    Public Sub Login_refuses_empty_fields_a_wrong_password_and_an_old_key()
+    Public Sub Login_refuses_empty_fields_a_wrong_password_an_old_key_and_a_server_it_cannot_trust()
         OnProgramThread(Sub()
                             Dim login As starting = Forms.starting
                             login.Show()
@@ -104,6 +110,23 @@ Public Class LoggingIn
                             Assert.StartsWith("Login Unsuccessful: ", Said(2))
                             Assert.StartsWith("Software out of date: ", Said(3))
                             Assert.True(login.Visible)
+                            Dim realServer As String = LoginServer
+                            Using emptyReplies As New Net.HttpListener()
+                                emptyReplies.Prefixes.Add("http://127.0.0.1:8443/")
+                                emptyReplies.Start()
+                                emptyReplies.BeginGetContext(Sub(request) emptyReplies.EndGetContext(request).Response.Close(), Nothing)
+                                Try
+                                    LoginServer = "http://127.0.0.1:8443/securisend/login.php"
+                                    login.Button1.PerformClick()
+                                    Assert.False(login.Panel1.Visible)
+                                    Said.Clear()
+                                    LoginServer = "https://localhost/securisend/login.php"
+                                    login.Button1.PerformClick()
+                                    Assert.StartsWith("SecuriSend: Can not connect to SecuriSend SSL Server.", Assert.Single(Said))
+                                Finally
+                                    LoginServer = realServer
+                                End Try
+                            End Using
                         End Sub)
     End Sub
 End Class
@@ -122,6 +145,11 @@ Public Class Receiving
                             Assert.Equal("friend;" & DoBinary("Hello") & ";" & DoBinary("Just one"), File.ReadAllText(Path.Combine(Application.StartupPath, name, ids(0))))
                             Forms.dlmessages.CLOSEBUTTON.PerformClick()
                             Assert.Equal("friend : Hello |" & ids(0), main.INBOXLIST.Items(0))
+                            File.WriteAllText(Path.Combine(Application.StartupPath, name, "inbox"), "")
+                            sendMessage("friend", name, "Again", "Alone")
+                            main.ToolStripLabel2.PerformClick()
+                            Forms.dlmessages.CLOSEBUTTON.PerformClick()
+                            Assert.Equal("friend : Again |" & Assert.Single(Inbox(name)), Assert.Single(main.INBOXLIST.Items))
                         End Sub)
     End Sub
 
@@ -277,6 +305,9 @@ Public Class HelpMenu
                                 main.AD_LABEL.PerformClick()
                                 Assert.Null(LinkOpened())
                             End Sub)
+            StandIn.Stop()
+            StandIn.Start("--Ad=""Visit the shop""")
+            OnProgramThread(Sub() Assert.Equal("Visit the shop", SignIn(NewName()).AD_LABEL.Text))
         Finally
             StandIn.Stop()
             StandIn.Start()
