@@ -1,9 +1,10 @@
 ' Stand-in for the messaging server that the program talks to, which can't be had here.
 ' It serves /securisend/login.php over HTTPS on 127.0.0.1:443 with a self-signed certificate for
 ' 127.0.0.1, made at its first start and kept beside it (standin.pfx, and standin.crt for the trust
-' store of the program, which checks certificates), and answers every action that the program calls from what it keeps in memory: accounts
-' and the messages that wait for them. Start settings: --Key=<the key the program carries> and,
-' for the ad service stand-in, --Ad="text|link" (with none, checkads answers HIDE).
+' store of the program, which checks certificates). It answers every action that the program calls
+' from what it keeps in memory: accounts and the messages that wait for them. Start settings:
+' --Key=<the key the program carries> and, for the ad service stand-in, --Ad="text|link" (with none,
+' checkads answers HIDE).
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Net
@@ -42,7 +43,6 @@ Module Program
             ' Mono matches the address that the program asks for against the DNS names.
             Dim names As New SubjectAlternativeNameBuilder()
             names.AddDnsName("127.0.0.1")
-            names.AddIpAddress(IPAddress.Loopback)
             request.CertificateExtensions.Add(names.Build())
             Dim certificate As X509Certificate2 = request.CreateSelfSigned(DateTimeOffset.UtcNow.AddDays(-1), DateTimeOffset.UtcNow.AddYears(10))
             File.WriteAllBytes(kept, certificate.Export(X509ContentType.Pkcs12))
