@@ -45,7 +45,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub ui_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim adStatus As String
 

@@ -93,7 +93,7 @@ Public Class dlmessages
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles CLOSEBUTTON.Click
+    Private Sub CLOSEBUTTON_Click(sender As Object, e As EventArgs) Handles CLOSEBUTTON.Click
         MainForm.loadInbox()
         Close()
     End Sub
