@@ -4,12 +4,12 @@ Public Class MainForm
 
     Sub loadInbox()
 
-        Dim fstr As String
-        Dim bfil As StreamReader = New StreamReader(dataFiles & CURRUSER.Text & "\inbox")
-        fstr = bfil.ReadToEnd()
-        bfil.Close()
+        Dim inboxContents As String
+        Dim inboxReader As StreamReader = New StreamReader(dataFiles & CURRUSER.Text & "\inbox")
+        inboxContents = inboxReader.ReadToEnd()
+        inboxReader.Close()
 
-        Dim ViewerList() As String = fstr.Split(";")
+        Dim ViewerList() As String = inboxContents.Split(";")
 
         INBOXLIST.Items.Clear()
         For Each itm As String In ViewerList
@@ -18,13 +18,13 @@ Public Class MainForm
             strviewer.Close()
 
             Dim strvList() As String = strvTemp.Split(";")
-            Dim temp2 As String = strvList(1)
-            Dim temp3 As String = strvList(0)
-            Dim temp1 As String = DoUnBinary(temp2)
+            Dim encSubject As String = strvList(1)
+            Dim fromUser As String = strvList(0)
+            Dim subject As String = DoUnBinary(encSubject)
 
-            Dim endarr As String = temp3 & " : " & temp1 & " |" & itm
+            Dim inboxLine As String = fromUser & " : " & subject & " |" & itm
 
-            INBOXLIST.Items.Add(endarr)
+            INBOXLIST.Items.Add(inboxLine)
         Next
 
     End Sub
@@ -57,14 +57,14 @@ Public Class MainForm
 
             AD_LABEL.Visible = True
 
-            Dim strarr As String = sendHttpRequest(LoginServer & "?action=getad&privKey=" & "YOUR_PRIVATE_KEY")
+            Dim adReply As String = sendHttpRequest(LoginServer & "?action=getad&privKey=" & "YOUR_PRIVATE_KEY")
 
-            Dim splarr() As String = strarr.Split("|")
-            Dim ad1 As String = splarr(0)
-            Dim ad2 As String = If(splarr.Length > 1, splarr(1), "")
+            Dim adParts() As String = adReply.Split("|")
+            Dim adText As String = adParts(0)
+            Dim adLink As String = If(adParts.Length > 1, adParts(1), "")
 
-            AD_LABEL.Text = ad1
-            TEMP.Text = ad2
+            AD_LABEL.Text = adText
+            TEMP.Text = adLink
 
         End If
 
@@ -89,13 +89,13 @@ Public Class MainForm
         strsreader.Close()
         Dim strarr() As String = strstemp.Split(";")
         Dim strfrom As String = strarr(0)
-        Dim strto As String = strarr(1)
+        Dim strsubject As String = strarr(1)
         Dim strmess As String = strarr(2)
         Dim strfullmess As String = DoUnBinary(strmess)
-        Dim strfullto As String = DoUnBinary(strto)
+        Dim strfullsubject As String = DoUnBinary(strsubject)
 
         MSGFROM.Text = strfrom
-        MSGSUBJECT.Text = strfullto
+        MSGSUBJECT.Text = strfullsubject
         VIEWERBOX.Text = strfullmess
         MSGOPTIONS.Visible = True
         REPLYBUTTON.Visible = True

@@ -21,20 +21,20 @@ Public Class dlmessages
             If messageNumber = "1" Then
                 Dim MessageMain() As String = messageList.Split(";")
                 Dim messageID As String = Path.GetFileName(MessageMain(0).Replace("\", "/"))
-                Dim dateTime As String = MessageMain(1)
+                Dim fromUser As String = MessageMain(1)
                 Dim subject As String = MessageMain(2)
                 Dim encMessage As String = MessageMain(3)
                 Dim messageFile As New StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\" & messageID)
-                Dim messageFileN As String = dateTime & ";" & subject & ";" & encMessage
+                Dim messageFileN As String = fromUser & ";" & subject & ";" & encMessage
                 messageFile.Write(messageFileN)
                 messageFile.Close()
                 'READ AND PUT MESSAGEID INTO INBOX FILE AND DISPLAY ONSCREEN
                 Dim r As StreamReader
                 r = New StreamReader(dataFiles & MainForm.CURRUSER.Text & "\inbox")
-                Dim msgCount As String = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
-                If msgCount = "" Then boolEmpty = True
+                Dim inboxContents As String = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
+                If inboxContents = "" Then boolEmpty = True
                 r.Close()
-                Dim setMsgId As String = messageID & ";" & msgCount
+                Dim setMsgId As String = messageID & ";" & inboxContents
                 Dim objWriter As New System.IO.StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                 objWriter.Write(setMsgId)
                 objWriter.Close()
@@ -49,20 +49,20 @@ Public Class dlmessages
                 For Each x In deMessageMain
                     Dim ReadMessageMain() As String = x.Split(";")
                     Dim ReadmessageID As String = Path.GetFileName(ReadMessageMain(0).Replace("\", "/"))
-                    Dim ReaddateTime As String = ReadMessageMain(1)
+                    Dim ReadfromUser As String = ReadMessageMain(1)
                     Dim Readsubject As String = ReadMessageMain(2)
                     Dim ReadencMessage As String = ReadMessageMain(3)
                     Dim ReadMessageFile As New StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\" & ReadmessageID)
-                    Dim ReadMessageFileN As String = ReaddateTime & ";" & Readsubject & ";" & ReadencMessage
+                    Dim ReadMessageFileN As String = ReadfromUser & ";" & Readsubject & ";" & ReadencMessage
                     ReadMessageFile.Write(ReadMessageFileN)
                     ReadMessageFile.Close()
                     'READ AND PUT MESSAGEID INTO INBOX FILE AND DISPLAY ONSCREEN
                     Dim rr As StreamReader
                     rr = New StreamReader(dataFiles & MainForm.CURRUSER.Text & "\inbox")
-                    Dim ReadmsgCount As String = rr.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
-                    If ReadmsgCount = "" Then boolEmpty = True
+                    Dim ReadinboxContents As String = rr.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
+                    If ReadinboxContents = "" Then boolEmpty = True
                     rr.Close()
-                    Dim ReadsetMsgId As String = ReadmessageID & ";" & ReadmsgCount
+                    Dim ReadsetMsgId As String = ReadmessageID & ";" & ReadinboxContents
                     Dim ReadobjWriter As New System.IO.StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\inbox")
                     ReadobjWriter.Write(ReadsetMsgId)
                     ReadobjWriter.Close()
@@ -78,14 +78,14 @@ Public Class dlmessages
             End If
             'REMOVE TRAILING SEMICOLON
             If boolEmpty = True Then
-                Dim msgCount As String
+                Dim inboxContents As String
                 Dim r As StreamReader
                 r = New StreamReader(dataFiles & MainForm.CURRUSER.Text & "\inbox")
-                msgCount = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
+                inboxContents = r.ReadToEnd() 'THE CONTENTS OF THE INBOX FILE
                 r.Close()
-                Dim MSGID As String = msgCount.Substring(0, msgCount.Length - 1)
+                Dim trimmedInbox As String = inboxContents.Substring(0, inboxContents.Length - 1)
                 Dim objWriter As New System.IO.StreamWriter(dataFiles & MainForm.CURRUSER.Text & "\inbox")
-                objWriter.Write(MSGID)
+                objWriter.Write(trimmedInbox)
                 objWriter.Close()
             End If
             PROGRESSSTATUS.Visible = True
