@@ -76,8 +76,7 @@ Public Class MainForm
 
     Private Sub INBOXLIST_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles INBOXLIST.SelectedIndexChanged
 
-        If INBOXLIST.SelectedItem = "" Then : Exit Sub : Else
-        End If
+        If INBOXLIST.SelectedItem = "" Then Exit Sub
 
         Dim strtemp As String = INBOXLIST.SelectedItem
 
@@ -166,7 +165,7 @@ Public Class MainForm
     End Sub
 
     Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
-        Dim updateStatus As String = CStr(sendHttpRequest(LoginServer & "?action=checkupdate&privKey=" & privKey))
+        Dim updateStatus As String = sendHttpRequest(LoginServer & "?action=checkupdate&privKey=" & privKey)
         If updateStatus = "KeyWrong" Then
             MsgBox("This software is out of date. Please update this software", MsgBoxStyle.Critical, "Software out of date")
         End If

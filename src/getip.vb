@@ -39,7 +39,7 @@ Module getip
             sb.Append(System.Convert.ToString(Character, 2).PadLeft(8, "0"c))
             sb.Append("3") 'THIS IS OUR SPACE CHARACTER
         Next
-        ConVal = sb.ToString.Substring(0, sb.ToString().Length - 0)
+        ConVal = sb.ToString
         Dim NewConVal As String = ConVal.Replace("0", "2") 'WE CONVERT THE ZEROS TO 2 SO WE CAN REPLACE MULTIPLE RANGES IN OUR DoUnBinary function without messing up the 1's and 0's
         Return NewConVal
     End Function

@@ -5,7 +5,7 @@ Public Class starting
         If PASSWORD.Text = "" Then MsgBox("Please enter a password") : Exit Sub
         Panel1.Visible = True
         STATUS.Text = "Attempting login..."
-        Dim attemptLogin As String = CStr(getip.sendHttpRequest(getip.LoginServer & "?action=checklogin&privKey=" & getip.privKey & "&username=" & Uri.EscapeDataString(USERNAME.Text) & "&password=" & Uri.EscapeDataString(PASSWORD.Text)))
+        Dim attemptLogin As String = getip.sendHttpRequest(getip.LoginServer & "?action=checklogin&privKey=" & getip.privKey & "&username=" & Uri.EscapeDataString(USERNAME.Text) & "&password=" & Uri.EscapeDataString(PASSWORD.Text))
         If attemptLogin <> "logingood" Then
             Panel1.Visible = False
         End If
@@ -44,7 +44,7 @@ Public Class starting
         If PASSWORD.Text = "" Then MsgBox("Please enter a password") : Exit Sub
         Panel1.Visible = True
         STATUS.Text = "Registering"
-        Dim registering As String = CStr(getip.sendHttpRequest(getip.LoginServer & "?action=register&privKey=" & getip.privKey & "&username=" & Uri.EscapeDataString(USERNAME.Text) & "&password=" & Uri.EscapeDataString(PASSWORD.Text)))
+        Dim registering As String = getip.sendHttpRequest(getip.LoginServer & "?action=register&privKey=" & getip.privKey & "&username=" & Uri.EscapeDataString(USERNAME.Text) & "&password=" & Uri.EscapeDataString(PASSWORD.Text))
         If registering = "registered" Then
             STATUS.Text = "Registration Complete"
             IO.Directory.CreateDirectory(getip.dataFiles & USERNAME.Text)
