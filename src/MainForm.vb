@@ -100,7 +100,7 @@ Public Class MainForm
         REPLYBUTTON.Visible = True
 
 
-        Me.Text = "SecuriSend" & " - Inbox"
+        Me.Text = "SecuriSend - Inbox"
 
     End Sub
 
